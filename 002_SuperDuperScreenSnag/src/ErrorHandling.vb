@@ -1,0 +1,8 @@
+Module ErrorHandling
+    ''' <summary>
+    ''' Only the message is shown, as a warning; the stack trace is dropped.
+    ''' </summary>
+    Friend Sub ShowError(ByVal Ex As Exception)
+        MessageBox.Show(Ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1, CType(0, MessageBoxOptions))
+    End Sub
+End Module
