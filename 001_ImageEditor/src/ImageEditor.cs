@@ -456,6 +456,14 @@ namespace ImageEditor
 			}
 		}
 
+		private void MouseMove_Line(System.Windows.Forms.MouseEventArgs e)
+		{
+			// While the left button is held, the end of the line follows the mouse.
+			if (e.Button == System.Windows.Forms.MouseButtons.Left) {
+				ptMouseDragPoint = new System.Drawing.Point(e.X, e.Y);
+			}
+		}
+
 		private void MouseUp_Line(System.Windows.Forms.MouseEventArgs e)
 		{
 			// Every mouse-up while using the Line tool reports a line.
