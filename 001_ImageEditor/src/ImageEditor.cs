@@ -50,6 +50,24 @@ namespace ImageEditor
 		
 		#endregion
 
+		public ImageEditor()
+		{
+			//This call is required by the Windows Form Designer.
+			InitializeComponent();
+			aUndoList = new System.Collections.ArrayList();
+			aAllFilesList = new System.Collections.ArrayList();
+			// The fill is half transparent, so the picture shows through the box and the line
+			// preview drawn with it.
+			oEditRectangleFill = System.Drawing.Color.FromArgb(128, System.Drawing.Color.DodgerBlue);
+			oEditRectangleBorder = System.Drawing.Color.Black;
+			MouseDown += new System.Windows.Forms.MouseEventHandler(ImageEditor_MouseDown);
+			MouseUp += new System.Windows.Forms.MouseEventHandler(ImageEditor_MouseUp);
+			MouseMove += new System.Windows.Forms.MouseEventHandler(ImageEditor_MouseMove);
+			KeyDown += new System.Windows.Forms.KeyEventHandler(ImageEditor_KeyDown);
+			KeyUp += new System.Windows.Forms.KeyEventHandler(ImageEditor_KeyUp);
+			DoubleClick += new System.EventHandler(ImageEditor_DoubleClick);
+		}
+
 		//UserControl overrides dispose to clean up the component list.
 		protected override void Dispose(bool disposing)
 		{
@@ -325,8 +343,9 @@ namespace ImageEditor
 				if (CanRedo) {
 					iUndoIndex += 1;
 					string path = aUndoList[iUndoIndex].ToString();
-					// Unlike Undo, the client size is not changed here.
+					// As in Undo, the client size follows the picture, which a crop may have changed.
 					_Image = System.Drawing.Image.FromFile(path);
+					ClientSize = _Image.Size;
 					Invalidate();
 					//undo descrementation
 					if (iUndoIndex == (aUndoList.Count - 1)) {
@@ -382,6 +401,15 @@ namespace ImageEditor
 		
 		#region Events
 
+		private void ImageEditor_MouseDown(object sender, System.Windows.Forms.MouseEventArgs e)
+		{
+			ptMouseClickPoint = new System.Drawing.Point(e.X, e.Y);
+			if (oTool == Enumerations.ToolType.Rectangle) {
+				MouseDown_Rectangle(e);
+			} else if (oTool == Enumerations.ToolType.Line) {
+				MouseDown_Line(e);
+			}
+		}
 		private void ImageEditor_MouseUp(object sender, System.Windows.Forms.MouseEventArgs e)
 		{
 			
@@ -413,6 +441,21 @@ namespace ImageEditor
 		{
 			PerformAccept();
 			
+		}
+		private void MouseDown_Rectangle(System.Windows.Forms.MouseEventArgs e)
+		{
+			if (_EditRectangle.Contains(e.X, e.Y)) {
+				// The same 10x10 handle that MouseMove_Rectangle shows with the resize cursor.
+				if (e.X > _EditRectangle.Left + _EditRectangle.Width - 10 & e.Y > _EditRectangle.Top + _EditRectangle.Height - 10) {
+					oAction = Enumerations.ActionType.Resizing;
+				} else {
+					oAction = Enumerations.ActionType.Moving;
+					ptRectanglePoint = _EditRectangle.Location;
+				}
+			} else {
+				oAction = Enumerations.ActionType.Selecting;
+				_EditRectangle = new System.Drawing.Rectangle(e.X, e.Y, 0, 0);
+			}
 		}
 		private void MouseMove_Rectangle(System.Windows.Forms.MouseEventArgs e)
 		{
@@ -454,6 +497,12 @@ namespace ImageEditor
 					RectangleAcceptedEvent(_EditRectangle);
 				_EditRectangle = new System.Drawing.Rectangle();
 			}
+		}
+
+		private void MouseDown_Line(System.Windows.Forms.MouseEventArgs e)
+		{
+			// The line starts at the press, so a click without a drag reports no line to (0,0).
+			ptMouseDragPoint = ptMouseClickPoint;
 		}
 
 		private void MouseMove_Line(System.Windows.Forms.MouseEventArgs e)
