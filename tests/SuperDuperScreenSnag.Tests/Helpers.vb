@@ -21,6 +21,19 @@ Friend Module Helpers
         Return sPath
     End Function
 
+    ''' <summary>What the code writes to standard output, where the mail stand-in shows its drafts.</summary>
+    Friend Function ConsoleOutput(ByVal Work As Action) As String
+        Dim oOld As TextWriter = Console.Out
+        Dim oOut As New StringWriter
+        Console.SetOut(oOut)
+        Try
+            Work()
+        Finally
+            Console.SetOut(oOld)
+        End Try
+        Return oOut.ToString
+    End Function
+
 End Module
 
 ''' <summary>
