@@ -209,8 +209,7 @@ Public Class PictureViewer
             strFilename = Me.SaveImage()
         Else
             If Not Directory.Exists(GlobalObjects.oConfig.DefaultSavePath) Then Directory.CreateDirectory(GlobalObjects.oConfig.DefaultSavePath)
-            strFilename = Me.SaveImage(String.Format("{0}\{1}", _
-                GlobalObjects.oConfig.DefaultSavePath, GlobalObjects.oConfig.DefaultEmailFilename))
+            strFilename = Me.SaveImage(Path.Combine(GlobalObjects.oConfig.DefaultSavePath, GlobalObjects.oConfig.DefaultEmailFilename))
         End If
         If Not IsNothing(strFilename) Then
             ' The form closes only when Send reports success.

@@ -47,4 +47,27 @@ Public Class BatchEmailTests
         oForm.Close()
     End Sub
 
+    <Fact>
+    Public Sub SendAttachesEveryCheckedFileAndOnlyThose()
+        Dim sFolder As String = NewTempFolder()
+        For Each sName As String In New String() {"a.png", "b.png", "c.png"}
+            NewFile(sFolder, sName, Date.Now)
+        Next
+        oConfig = New ConfigClass
+        oConfig.DefaultSavePath = sFolder
+        Dim oForm As New BatchEmailForm
+        oForm.Show()
+        For Each lvi As ListViewItem In oForm.lvwFiles.Items
+            If lvi.Text = "b.png" Then lvi.Checked = False
+        Next
+        Dim sDraft As String = ConsoleOutput(Sub() oForm.btnSend.PerformClick())
+        Dim aAttached As New List(Of String)
+        For Each sLine As String In sDraft.Split(New String() {Environment.NewLine}, StringSplitOptions.RemoveEmptyEntries)
+            If sLine.StartsWith("Attachment: ") Then aAttached.Add(sLine)
+        Next
+        aAttached.Sort()
+        Assert.Equal(New String() {String.Format("Attachment: {0}\a.png", sFolder), String.Format("Attachment: {0}\c.png", sFolder)}, aAttached.ToArray)
+        oForm.Close()
+    End Sub
+
 End Class
