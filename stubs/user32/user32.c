@@ -15,7 +15,12 @@ void keybd_event(unsigned char vk, unsigned char scan, int flags, int extra)
 	/* Digits and capital letters share their codes with X's keysyms. */
 	KeySym sym = vk == VK_SNAPSHOT ? XK_Print : vk;
 	KeyCode code = XKeysymToKeycode(display, sym);
-	if (code != 0)
-		XTestFakeKeyEvent(display, code, (flags & KEYEVENTF_KEYUP) ? False : True, CurrentTime);
+	/* Windows repeats no key sent this way, but the X server repeats a key held down, so a key-down
+	 * is sent as a press and its release. */
+	if (code != 0) {
+		if (!(flags & KEYEVENTF_KEYUP))
+			XTestFakeKeyEvent(display, code, True, CurrentTime);
+		XTestFakeKeyEvent(display, code, False, CurrentTime);
+	}
 	XCloseDisplay(display);
 }
