@@ -43,9 +43,11 @@ End Module
 Friend Class DialogAnswer
     Implements IDisposable
 
-    Private WithEvents tmrPoll As New Timer With {.Interval = 100}
+    Private WithEvents tmrPoll As New Timer With {.Interval = 250}
     Private ReadOnly Answers As New Queue(Of Action(Of Form))
     Private ReadOnly Answered As New List(Of Form)
+    Private oShowing As Form
+    Private oSeen As Form
     Public ReadOnly Captions As New List(Of String)
 
     Public Sub New(ByVal ParamArray Answers() As Action(Of Form))
@@ -56,11 +58,28 @@ Friend Class DialogAnswer
     End Sub
 
     Private Sub tmrPoll_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles tmrPoll.Tick
+        If oShowing IsNot Nothing Then
+            ' A dialog still showing after its answer got it too early, so it gets it again.
+            If oShowing.Visible Then
+                Answers.Peek()(oShowing)
+                Return
+            End If
+            Answers.Dequeue()
+            oShowing = Nothing
+        End If
+        If Answers.Count = 0 Then Return
         For Each f As Form In New ArrayList(Application.OpenForms)
-            If f.Modal AndAlso Not Answered.Contains(f) AndAlso Answers.Count > 0 Then
+            If f.Modal AndAlso f.Visible AndAlso Not Answered.Contains(f) Then
+                ' A dialog is answered on the tick after it shows, once it has filled itself in.
+                If Not f.Equals(oSeen) Then
+                    oSeen = f
+                    Return
+                End If
                 Answered.Add(f)
                 Captions.Add(f.Text)
-                Answers.Dequeue()(f)
+                oShowing = f
+                Answers.Peek()(f)
+                Return
             End If
         Next
     End Sub
