@@ -15,6 +15,14 @@ Friend Module Helpers
         Throw New MissingMethodException(Target.GetType.Name, Name)
     End Function
 
+    Friend Function Solid(ByVal c As Color, Optional ByVal Width As Integer = 32, Optional ByVal Height As Integer = 32) As Bitmap
+        Dim bmp As New Bitmap(Width, Height)
+        Using g As Graphics = Graphics.FromImage(bmp)
+            g.Clear(c)
+        End Using
+        Return bmp
+    End Function
+
     Friend Function NewTempFolder() As String
         Dim sPath As String = Path.Combine(Path.GetTempPath, Path.GetRandomFileName)
         Directory.CreateDirectory(sPath)

@@ -14,14 +14,6 @@ Public Class LauncherTests
         Return oSplash
     End Function
 
-    Private Shared Function Solid(ByVal c As Color, Optional ByVal Width As Integer = 32, Optional ByVal Height As Integer = 32) As Bitmap
-        Dim bmp As New Bitmap(Width, Height)
-        Using g As Graphics = Graphics.FromImage(bmp)
-            g.Clear(c)
-        End Using
-        Return bmp
-    End Function
-
     <Fact>
     Public Sub HoverShowsDescriptionAndNormalImage_LeaveClearsIt()
         Dim oSplash As SplashScreen = NewLauncher()

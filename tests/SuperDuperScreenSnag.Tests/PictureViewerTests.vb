@@ -10,11 +10,7 @@ Public Class PictureViewerTests
         oConfig.LineColour = sLine
         oConfig.TextColour = "White"
         oConfig.RectangleOpacity = iOpacity
-        Dim bmp As New Bitmap(Width, Height)
-        Using g As Graphics = Graphics.FromImage(bmp)
-            g.Clear(Color.Black)
-        End Using
-        Dim oViewer As New PictureViewer(bmp)
+        Dim oViewer As New PictureViewer(Solid(Color.Black, Width, Height))
         oViewer.Show()
         Return oViewer
     End Function
