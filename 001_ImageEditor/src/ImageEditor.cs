@@ -199,11 +199,13 @@ namespace ImageEditor
 		{
 			try {
 				CropArea = GetLogicalArea(CropArea);
-				// The copy is taken before _Image is disposed, because the copy is what the crop
-				// is drawn from.
+				// The crop's bitmap is made first, so an area with no size throws while _Image is
+				// still whole. The copy is taken before _Image is disposed, because the copy is
+				// what the crop is drawn from.
+				System.Drawing.Bitmap CroppedImage = new System.Drawing.Bitmap(CropArea.Width, CropArea.Height);
 				System.Drawing.Bitmap OldImage = new System.Drawing.Bitmap(_Image);
 				_Image.Dispose();
-				_Image = new System.Drawing.Bitmap(CropArea.Width, CropArea.Height);
+				_Image = CroppedImage;
 				System.Drawing.Graphics g = System.Drawing.Graphics.FromImage(_Image);
 				// Copies the pixels under CropArea to the origin of the new bitmap, which is
 				// exactly the crop's size.
@@ -238,7 +240,9 @@ namespace ImageEditor
 				_Image.Dispose();
 				_Image = new System.Drawing.Bitmap(W, H);
 				g = System.Drawing.Graphics.FromImage(_Image);
-				g.FillRectangle(new System.Drawing.SolidBrush(BackgroundColor), 0, 0, W, H);
+				System.Drawing.SolidBrush BackgroundBrush = new System.Drawing.SolidBrush(BackgroundColor);
+				g.FillRectangle(BackgroundBrush, 0, 0, W, H);
+				BackgroundBrush.Dispose();
 				g.DrawImage(OldImage, 0, 0);
 				g.Dispose();
 				OldImage.Dispose();
@@ -319,7 +323,9 @@ namespace ImageEditor
 					}
 					iUndoIndex -= 1;
 					string path = aUndoList[iUndoIndex].ToString();
-					// Image.FromFile keeps the file open while the image is in use.
+					// Image.FromFile keeps the file open while the image is in use, so the picture
+					// it replaces is disposed first.
+					_Image.Dispose();
 					_Image = System.Drawing.Image.FromFile(path);
 					ClientSize = _Image.Size;
 					Invalidate();
@@ -343,7 +349,9 @@ namespace ImageEditor
 				if (CanRedo) {
 					iUndoIndex += 1;
 					string path = aUndoList[iUndoIndex].ToString();
-					// As in Undo, the client size follows the picture, which a crop may have changed.
+					// As in Undo, the picture it replaces is disposed and the client size follows the
+					// picture, which a crop may have changed.
+					_Image.Dispose();
 					_Image = System.Drawing.Image.FromFile(path);
 					ClientSize = _Image.Size;
 					Invalidate();
@@ -385,15 +393,21 @@ namespace ImageEditor
 			}
 			if (oTool == Enumerations.ToolType.Rectangle) {
 				if (!_EditRectangle.IsEmpty) {
-					e.Graphics.FillRectangle(new System.Drawing.SolidBrush(oEditRectangleFill), _EditRectangle);
-					e.Graphics.DrawRectangle(new System.Drawing.Pen(oEditRectangleBorder), _EditRectangle);
+					System.Drawing.SolidBrush FillBrush = new System.Drawing.SolidBrush(oEditRectangleFill);
+					System.Drawing.Pen BorderPen = new System.Drawing.Pen(oEditRectangleBorder);
+					e.Graphics.FillRectangle(FillBrush, _EditRectangle);
+					e.Graphics.DrawRectangle(BorderPen, _EditRectangle);
+					FillBrush.Dispose();
+					BorderPen.Dispose();
 					// Text is drawn into the box only when it is wider than 30 pixels.
 					if (Text.Length > 0 && _EditRectangle.Width > 30) e.Graphics.DrawString(Text, Font, System.Drawing.Brushes.Black, new System.Drawing.RectangleF(_EditRectangle.X, _EditRectangle.Y, _EditRectangle.Width, _EditRectangle.Height));
 				}
 			} else if (oTool == Enumerations.ToolType.Line && (!ptMouseDragPoint.IsEmpty)) {
 				// The line preview shows only while the drag point is set. MouseUp_Line clears it,
 				// so a point at (0,0) also hides the preview.
-				e.Graphics.DrawLine(new System.Drawing.Pen(oEditRectangleFill, 3), ptMouseClickPoint, ptMouseDragPoint);
+				System.Drawing.Pen LinePen = new System.Drawing.Pen(oEditRectangleFill, 3);
+				e.Graphics.DrawLine(LinePen, ptMouseClickPoint, ptMouseDragPoint);
+				LinePen.Dispose();
 			}
 			
 		}

@@ -119,11 +119,16 @@ namespace ImageEditor.Tests
 		{
 			TestEditor ed = new TestEditor(200, 100);
 			ed.CropImage(new Rectangle(0, 0, 50, 40));
+			Image cropped = ed.Image;
 			ed.Undo();
 			Assert.Equal(new Size(200, 100), ed.ClientSize);
 			Assert.True(ed.CanRedo);
+			// The picture that Undo or Redo replaces is released.
+			Assert.Throws<System.ArgumentException>(() => cropped.Width);
 
+			Image undone = ed.Image;
 			ed.Redo();
+			Assert.Throws<System.ArgumentException>(() => undone.Width);
 			Assert.Equal(new Size(50, 40), ed.ClientSize);
 			Assert.Equal(new Size(50, 40), ed.Image.Size);
 			Assert.False(ed.CanRedo);
