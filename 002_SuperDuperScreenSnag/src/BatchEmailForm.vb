@@ -105,7 +105,7 @@ Public Class BatchEmailForm
     ''' <summary>
     ''' Returns True only if the user confirms and every delete succeeds. An empty list returns
     ''' False without asking. No is the default answer. A failing delete stops the loop, and files
-    ''' deleted before it stay deleted.
+    ''' deleted before it stay deleted, so the list is refreshed after the error is shown.
     ''' </summary>
     Private Function DeleteFiles(ByVal Files As ArrayList) As Boolean
         Try
@@ -119,7 +119,8 @@ Public Class BatchEmailForm
                 Return True
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message, Application.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Error, MessageBoxDefaultButton.Button2)
+            MessageBox.Show(ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
+            Form_Populate()
         End Try
     End Function
 End Class

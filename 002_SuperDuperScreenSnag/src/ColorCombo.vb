@@ -102,18 +102,21 @@ Public Class ColorCombo
             (rect.Right + 5), r.Height - 2)
             If InStr(1, e.State.ToString.ToLower, "selected") > 0 Then
                 e.Graphics.FillRectangle(SystemBrushes.Highlight, e.Bounds)
-                ' CurrentColor changes only when a selected row is painted, so it follows drawing
-                ' rather than SelectedIndex.
-                curCollor = Color.FromName(bgColor)
+                ' CurrentColor changes only when the selected item is painted as selected, so it
+                ' follows drawing. A row highlighted under the pointer in the open list is not the
+                ' selection and leaves it alone.
+                If e.Index = Me.SelectedIndex Then curCollor = Color.FromName(bgColor)
             Else
                 e.Graphics.FillRectangle(SystemBrushes.Window, e.Bounds)
             End If
-            e.Graphics.FillRectangle(New SolidBrush(Color.FromName(bgColor)), rect)
+            Dim swatchBrush As New SolidBrush(Color.FromName(bgColor))
+            e.Graphics.FillRectangle(swatchBrush, rect)
             e.Graphics.DrawRectangle(borderPen, rect)
             e.Graphics.DrawString(bgColor, Me.Font, fontBrush, rectText.Left, _
             rectText.Top)
             fontBrush.Dispose()
             borderPen.Dispose()
+            swatchBrush.Dispose()
         End If
     End Sub
 
@@ -132,13 +135,17 @@ Public Class ColorCombo
                 Dim mpoint1, mPoint2, mPoint3 As PointF
                 Dim gfx As Graphics
                 Dim b As Rectangle
+                Dim windowPen As New Pen(SystemColors.Window, 4)
+                Dim borderPen As New Pen(BorderColor, 2)
+                Dim boxBrush As New SolidBrush(BoxColor)
+                Dim boxPen As New Pen(BorderColor)
                 gfx = Me.CreateGraphics
                 ' The button box is 19 pixels wide at the right edge.
                 b = New Rectangle(Width - 20, 0, 19, Height - 1)
-                gfx.DrawRectangle(New Pen(SystemColors.Window, 4), Me.ClientRectangle)
-                gfx.DrawRectangle(New Pen(BorderColor, 2), Me.ClientRectangle)
-                gfx.FillRectangle(New SolidBrush(BoxColor), b)
-                gfx.DrawRectangle(New Pen(BorderColor), b)
+                gfx.DrawRectangle(windowPen, Me.ClientRectangle)
+                gfx.DrawRectangle(borderPen, Me.ClientRectangle)
+                gfx.FillRectangle(boxBrush, b)
+                gfx.DrawRectangle(boxPen, b)
                 mPath = New GraphicsPath
                 ' The arrow is a triangle built from integer-divided heights. For Height 21, the
                 ' top edge is at y=8 from x=Width-13 to Width-6, and the tip is at y=11.
@@ -149,10 +156,16 @@ Public Class ColorCombo
                 mPath.AddLine(mPoint2, mPoint3)
                 gfx.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
                 If Me.DroppedDown Then
-                    gfx.FillPath(New SolidBrush(SystemColors.HighlightText), mPath)
+                    gfx.FillPath(SystemBrushes.HighlightText, mPath)
                 Else
-                    gfx.FillPath(New SolidBrush(SystemColors.ControlText), mPath)
+                    gfx.FillPath(SystemBrushes.ControlText, mPath)
                 End If
+                mPath.Dispose()
+                gfx.Dispose()
+                windowPen.Dispose()
+                borderPen.Dispose()
+                boxBrush.Dispose()
+                boxPen.Dispose()
         End Select
     End Sub
 

@@ -137,8 +137,8 @@ Public Class ConfigClass
 
             Dim data As String = GetDataString()
 
-            ' ASCII gives one byte per character, so the string length equals the byte count.
-            fs.Write(Encoding.ASCII.GetBytes(data), 0, data.Length)
+            ' UTF-8 keeps every character, so the byte count, not the string length, is written.
+            fs.Write(Encoding.UTF8.GetBytes(data), 0, Encoding.UTF8.GetByteCount(data))
             fs.Flush()
             fs.Close()
             If store IsNot Nothing Then store.Close()
@@ -186,7 +186,7 @@ Public Class ConfigClass
             End If
 
             If data IsNot Nothing Then
-                Me.SetDataString(Encoding.ASCII.GetString(data))
+                Me.SetDataString(Encoding.UTF8.GetString(data))
             End If
 
         Catch ex As Exception

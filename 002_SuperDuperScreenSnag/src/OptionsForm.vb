@@ -25,6 +25,7 @@ Public Class OptionsForm
 			' Saved at once, so the chosen folder survives closing without Ok.
 			oConfig.DefaultSavePath = oBrowser.SelectedPath
 		End If
+		oBrowser.Dispose()
 
 	End Sub
 

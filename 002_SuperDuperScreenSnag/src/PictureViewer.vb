@@ -79,6 +79,7 @@ Public Class PictureViewer
                 ImageEd.Text = oForm.txtText.Text
                 ImageEd.Font = oForm.TextFont
             End If
+            oForm.Dispose()
         ElseIf Tool.Equals(tbbCropImage) Then
             ImageEd.Text = ""
             ResetToolButtons()
@@ -283,7 +284,9 @@ Public Class PictureViewer
                     My.Application.Info.ProductName, "www.screensnag.example")
                 ' The width is measured in bold but the text is drawn in the regular font. If the
                 ' image is 800 wide and the title measures 200, x = 300.
-                titleSize = grf.MeasureString(strTitle, New Font(Me.Font, FontStyle.Bold))
+                Dim fntBold As New Font(Me.Font, FontStyle.Bold)
+                titleSize = grf.MeasureString(strTitle, fntBold)
+                fntBold.Dispose()
                 grf.DrawString(strTitle, Me.Font, Brushes.Orange, (ImageEd.Image.Width - titleSize.Width) / 2, _
                     ImageEd.Image.Height - titleSize.Height + 1)
                 grf.Dispose()
@@ -321,12 +324,16 @@ Public Class PictureViewer
             ' RectangleOpacity is used as the alpha value; FromArgb throws for values outside
             ' 0–255.
             Dim colBg As Color = Color.FromArgb(GlobalObjects.oConfig.RectangleOpacity, Color.FromName(GlobalObjects.oConfig.LineColour))
-            grf.FillRectangle(New SolidBrush(colBg), Area)
+            Dim brBg As New SolidBrush(colBg)
+            grf.FillRectangle(brBg, Area)
             ControlPaint.DrawBorder(grf, Area, Color.Black, ButtonBorderStyle.Solid)
             Dim rectF As New RectangleF(Area.X, Area.Y, Area.Width, Area.Height)
             ' The text is wrapped inside the rectangle that was drawn.
-            grf.DrawString(ImageEd.Text, ImageEd.Font, New SolidBrush(Color.FromName(GlobalObjects.oConfig.TextColour)), rectF)
+            Dim brText As New SolidBrush(Color.FromName(GlobalObjects.oConfig.TextColour))
+            grf.DrawString(ImageEd.Text, ImageEd.Font, brText, rectF)
             grf.Dispose()
+            brBg.Dispose()
+            brText.Dispose()
             ImageEd.CommitRender()
         Catch ex As Exception
             ErrorHandling.ShowError(ex)
@@ -338,9 +345,13 @@ Public Class PictureViewer
             GetCurrentColours()
             Dim grf As Graphics = ImageEd.CreateGraphics
             Dim colBg As Color = Color.FromArgb(GlobalObjects.oConfig.RectangleOpacity, Color.FromName(GlobalObjects.oConfig.LineColour))
-            grf.FillRectangle(New SolidBrush(colBg), Area)
-            grf.DrawRectangle(New Pen(Color.FromName(GlobalObjects.oConfig.LineColour), 2), Area)
+            Dim brBg As New SolidBrush(colBg)
+            Dim pnLine As New Pen(Color.FromName(GlobalObjects.oConfig.LineColour), 2)
+            grf.FillRectangle(brBg, Area)
+            grf.DrawRectangle(pnLine, Area)
             grf.Dispose()
+            brBg.Dispose()
+            pnLine.Dispose()
             ImageEd.CommitRender()
         Catch ex As Exception
             ErrorHandling.ShowError(ex)
@@ -351,8 +362,10 @@ Public Class PictureViewer
         Try
             GetCurrentColours()
             Dim grf As Graphics = Graphics.FromImage(ImageEd.Image)
-            grf.DrawLine(New Pen(Color.FromName(GlobalObjects.oConfig.LineColour), 2), pt1, pt2)
+            Dim pnLine As New Pen(Color.FromName(GlobalObjects.oConfig.LineColour), 2)
+            grf.DrawLine(pnLine, pt1, pt2)
             grf.Dispose()
+            pnLine.Dispose()
             ImageEd.CommitRender()
         Catch ex As Exception
             ErrorHandling.ShowError(ex)

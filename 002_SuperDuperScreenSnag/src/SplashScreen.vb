@@ -124,12 +124,15 @@ Public Class SplashScreen
         ElseIf sender.Equals(picEmail) Then
             Dim oBatch As New BatchEmailForm
             oBatch.ShowDialog(Me)
+            oBatch.Dispose()
         ElseIf sender.Equals(picOptions) Then
             Dim oOptions As New OptionsForm
             oOptions.ShowDialog(Me)
+            oOptions.Dispose()
         ElseIf sender.Equals(picAbout) Then
             Dim oAbout As New AboutForm
             oAbout.ShowDialog(Me)
+            oAbout.Dispose()
         End If
 
     End Sub

@@ -27,12 +27,14 @@ Public Class OptionsTests
             oFirst.LineColour = "Red"
             oFirst.RectangleOpacity = 128
             oFirst.DefaultSavePath = "/tmp/snaps"
+            oFirst.DefaultEmailFilename = "écran.png"
             oFirst.SaveConfig()
 
             Dim oSecond As New ConfigClass
             Assert.Equal("Red", oSecond.LineColour)
             Assert.Equal(128, oSecond.RectangleOpacity)
             Assert.Equal("/tmp/snaps", oSecond.DefaultSavePath)
+            Assert.Equal("écran.png", oSecond.DefaultEmailFilename)
             Assert.Equal("White", oSecond.TextColour)
         Finally
             File.Delete(sFile)

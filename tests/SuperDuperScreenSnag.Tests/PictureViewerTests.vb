@@ -41,8 +41,13 @@ Public Class PictureViewerTests
     ''' <summary>Makes the combo take this colour as a user's pick does: the selected row is drawn.</summary>
     Private Shared Sub PickColour(ByVal cbo As ColorCombo, ByVal sColour As String)
         cbo.SelectedIndex = cbo.FindStringExact(sColour)
+        DrawRowSelected(cbo, sColour)
+    End Sub
+
+    ''' <summary>Draws this row highlighted, as the open list does for the row under the pointer.</summary>
+    Private Shared Sub DrawRowSelected(ByVal cbo As ColorCombo, ByVal sColour As String)
         Using g As Graphics = Graphics.FromImage(New Bitmap(200, 20))
-            CallHidden(cbo, "OnDrawItem", New DrawItemEventArgs(g, cbo.Font, New Rectangle(0, 0, 200, 16), cbo.SelectedIndex, DrawItemState.Selected))
+            CallHidden(cbo, "OnDrawItem", New DrawItemEventArgs(g, cbo.Font, New Rectangle(0, 0, 200, 16), cbo.FindStringExact(sColour), DrawItemState.Selected))
         End Using
     End Sub
 
@@ -97,6 +102,14 @@ Public Class PictureViewerTests
         DoubleClickAt(oViewer.ImageEd, 50, 50)
         Assert.Equal(New Size(100, 50), oViewer.ImageEd.Image.Size)
         Assert.Equal(New Size(100, 50), oViewer.ImageEd.ClientSize)
+
+        ' A box beside the picture crops nothing: the error is shown and the picture stays.
+        Drag(oViewer.ImageEd, 105, 10, 125, 40)
+        Using oAnswer As New DialogAnswer(DialogAnswer.Result(DialogResult.OK))
+            DoubleClickAt(oViewer.ImageEd, 115, 20)
+        End Using
+        Assert.Equal(New Size(100, 50), oViewer.ImageEd.Image.Size)
+        Assert.Equal(Color.Black.ToArgb, Pixel(oViewer, 50, 25))
         oViewer.Close()
     End Sub
 
@@ -131,6 +144,8 @@ Public Class PictureViewerTests
         oOptions.Show()
         PickColour(oOptions.cboLine, "Lime")
         PickColour(oOptions.cboText, "Yellow")
+        ' A row only pointed at in the open list is not chosen.
+        DrawRowSelected(oOptions.cboLine, "Red")
         oOptions.trkOpacity.Value = 255
         oOptions.btnOk.PerformClick()
         Assert.Equal("Lime", oConfig.LineColour)
