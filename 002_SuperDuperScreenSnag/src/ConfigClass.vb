@@ -138,7 +138,8 @@ Public Class ConfigClass
             Dim data As String = GetDataString()
 
             ' UTF-8 keeps every character, so the byte count, not the string length, is written.
-            fs.Write(Encoding.UTF8.GetBytes(data), 0, Encoding.UTF8.GetByteCount(data))
+            Dim bytes() As Byte = Encoding.UTF8.GetBytes(data)
+            fs.Write(bytes, 0, bytes.Length)
             fs.Flush()
             fs.Close()
             If store IsNot Nothing Then store.Close()
