@@ -101,10 +101,7 @@ Public Class SplashScreen
 
     End Sub
 
-    ''' <summary>
-    ''' Handles the MouseUp of all seven icons, not just the clipboard one.
-    ''' </summary>
-    Private Sub picClipboard_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles picEmail.MouseUp, picScreen.MouseUp, picWindow.MouseUp, picFile.MouseUp, picClipboard.MouseUp, picOptions.MouseUp, picAbout.MouseUp
+    Private Sub PictureBox_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles picEmail.MouseUp, picScreen.MouseUp, picWindow.MouseUp, picFile.MouseUp, picClipboard.MouseUp, picOptions.MouseUp, picAbout.MouseUp
 
         Dim pb As PictureBox
         pb = CType(sender, PictureBox)
@@ -137,7 +134,7 @@ Public Class SplashScreen
 
     End Sub
 
-    Private Sub picClipboard_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles picEmail.MouseDown, picScreen.MouseDown, picWindow.MouseDown, picFile.MouseDown, picClipboard.MouseDown, picOptions.MouseDown, picAbout.MouseDown
+    Private Sub PictureBox_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles picEmail.MouseDown, picScreen.MouseDown, picWindow.MouseDown, picFile.MouseDown, picClipboard.MouseDown, picOptions.MouseDown, picAbout.MouseDown
 
         Dim pb As PictureBox
         pb = CType(sender, PictureBox)
@@ -162,7 +159,7 @@ Public Class SplashScreen
 
         Try
 
-            Dim Cancel As Boolean = False
+            Dim HasBitmap As Boolean = False
             Dim iData As IDataObject
             iData = Clipboard.GetDataObject()
 
@@ -170,13 +167,13 @@ Public Class SplashScreen
             aFormats = iData.GetFormats()
             Dim iFormat As String
             For Each iFormat In aFormats
-                ' Cancel is set when any bitmap format is present; with none, nothing is shown.
-                If iFormat = "System.Drawing.Bitmap" Then Cancel = True
-                If iFormat = "Bitmap" Then Cancel = True
-                If iFormat = "DeviceIndependentBitmap" Then Cancel = True
+                ' HasBitmap is set when any bitmap format is present; with none, nothing is shown.
+                If iFormat = "System.Drawing.Bitmap" Then HasBitmap = True
+                If iFormat = "Bitmap" Then HasBitmap = True
+                If iFormat = "DeviceIndependentBitmap" Then HasBitmap = True
             Next
 
-            If Cancel Then
+            If HasBitmap Then
                 Dim bmp As Bitmap
                 ' Passing True asks for conversion, so the other two formats can still come back
                 ' as "Bitmap".
