@@ -11,12 +11,12 @@ Module GlobalMethods
         Dim Start As Integer
         Start = S.IndexOf("["c)
 
-        Dim End_Renamed As Integer
-        End_Renamed = S.LastIndexOf("]"c)
+        Dim Finish As Integer
+        Finish = S.LastIndexOf("]"c)
 
-        If Not (Start = -1) And Not (End_Renamed = -1) Then
+        If Not (Start = -1) And Not (Finish = -1) Then
             Start += 1
-            Return S.Substring(Start, End_Renamed - Start)
+            Return S.Substring(Start, Finish - Start)
         Else
             Return S
         End If
