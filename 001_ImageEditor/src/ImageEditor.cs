@@ -388,7 +388,7 @@ namespace ImageEditor
 		protected override void OnPaint(System.Windows.Forms.PaintEventArgs e)
 		{
 			//This section allows us to display the image on the user control
-			if (!(_Image == null)) {
+			if (_Image != null) {
 				e.Graphics.DrawImage(_Image, 0, 0);
 			}
 			if (oTool == Enumerations.ToolType.Rectangle) {
@@ -460,7 +460,7 @@ namespace ImageEditor
 		{
 			if (_EditRectangle.Contains(e.X, e.Y)) {
 				// The same 10x10 handle that MouseMove_Rectangle shows with the resize cursor.
-				if (e.X > _EditRectangle.Left + _EditRectangle.Width - 10 & e.Y > _EditRectangle.Top + _EditRectangle.Height - 10) {
+				if (e.X > _EditRectangle.Left + _EditRectangle.Width - 10 && e.Y > _EditRectangle.Top + _EditRectangle.Height - 10) {
 					oAction = Enumerations.ActionType.Resizing;
 				} else {
 					oAction = Enumerations.ActionType.Moving;
@@ -493,7 +493,7 @@ namespace ImageEditor
 			//This is for the resize handle
 			if (_EditRectangle.Contains(e.X, e.Y)) {
 				// The bottom-right 10x10 pixels of the box act as the resize handle.
-				if (e.X > _EditRectangle.Left + _EditRectangle.Width - 10 & e.Y > _EditRectangle.Top + _EditRectangle.Height - 10) {
+				if (e.X > _EditRectangle.Left + _EditRectangle.Width - 10 && e.Y > _EditRectangle.Top + _EditRectangle.Height - 10) {
 					Cursor = System.Windows.Forms.Cursors.SizeNWSE;
 				} else {
 					Cursor = System.Windows.Forms.Cursors.SizeAll;

@@ -197,7 +197,7 @@ Public Class ConfigClass
 
     Public Sub DeleteSetting(ByVal PropertyName As String)
         Try
-            _Data.Remove(PropertyName.ToString())
+            _Data.Remove(PropertyName)
         Catch
         End Try
     End Sub

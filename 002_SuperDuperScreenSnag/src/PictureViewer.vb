@@ -126,7 +126,7 @@ Public Class PictureViewer
                 System.Windows.Forms.MessageBoxButtons.OK, _
                 System.Windows.Forms.MessageBoxIcon.Exclamation, _
                 System.Windows.Forms.MessageBoxDefaultButton.Button1, _
-                CType(0, Windows.Forms.MessageBoxOptions))
+                0)
         End Try
     End Sub
 
@@ -249,7 +249,7 @@ Public Class PictureViewer
             MessageBox.Show(ex.Message, Application.ProductName, _
                 MessageBoxButtons.OK, MessageBoxIcon.Error, _
                     MessageBoxDefaultButton.Button1, _
-                        CType(0, MessageBoxOptions))
+                        0)
             strFilename = vbNullString
         End Try
         Return strFilename
@@ -300,7 +300,7 @@ Public Class PictureViewer
             MessageBox.Show(ex.Message, Application.ProductName, _
                 MessageBoxButtons.OK, MessageBoxIcon.Error, _
                     MessageBoxDefaultButton.Button1, _
-                        CType(0, MessageBoxOptions))
+                        0)
             strFilename = vbNullString
         End Try
         Return strFilename
