@@ -60,7 +60,6 @@ Public Class ColorCombo
 
     Private Sub LoadColors()
         Dim C As Color
-        Dim counter As Integer = 0
         Dim eNames As System.Array = System.Enum.GetValues(GetType(System.Drawing.KnownColor))
         Dim eVal As System.Drawing.KnownColor
         Dim strName As String
