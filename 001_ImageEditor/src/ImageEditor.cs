@@ -459,8 +459,7 @@ namespace ImageEditor
 		private void MouseDown_Rectangle(System.Windows.Forms.MouseEventArgs e)
 		{
 			if (_EditRectangle.Contains(e.X, e.Y)) {
-				// The same 10x10 handle that MouseMove_Rectangle shows with the resize cursor.
-				if (e.X > _EditRectangle.Left + _EditRectangle.Width - 10 && e.Y > _EditRectangle.Top + _EditRectangle.Height - 10) {
+				if (IsOnResizeHandle(e)) {
 					oAction = Enumerations.ActionType.Resizing;
 				} else {
 					oAction = Enumerations.ActionType.Moving;
@@ -470,6 +469,14 @@ namespace ImageEditor
 				oAction = Enumerations.ActionType.Selecting;
 				_EditRectangle = new System.Drawing.Rectangle(e.X, e.Y, 0, 0);
 			}
+		}
+		/// <summary>
+		/// The bottom-right 10x10 pixels of the box act as the resize handle, both for a press and
+		/// for the cursor.
+		/// </summary>
+		private bool IsOnResizeHandle(System.Windows.Forms.MouseEventArgs e)
+		{
+			return e.X > _EditRectangle.Left + _EditRectangle.Width - 10 && e.Y > _EditRectangle.Top + _EditRectangle.Height - 10;
 		}
 		private void MouseMove_Rectangle(System.Windows.Forms.MouseEventArgs e)
 		{
@@ -492,8 +499,7 @@ namespace ImageEditor
 			}
 			//This is for the resize handle
 			if (_EditRectangle.Contains(e.X, e.Y)) {
-				// The bottom-right 10x10 pixels of the box act as the resize handle.
-				if (e.X > _EditRectangle.Left + _EditRectangle.Width - 10 && e.Y > _EditRectangle.Top + _EditRectangle.Height - 10) {
+				if (IsOnResizeHandle(e)) {
 					Cursor = System.Windows.Forms.Cursors.SizeNWSE;
 				} else {
 					Cursor = System.Windows.Forms.Cursors.SizeAll;
