@@ -101,10 +101,9 @@ Public Class ColorCombo
             (rect.Right + 5), r.Height - 2)
             If InStr(1, e.State.ToString.ToLower, "selected") > 0 Then
                 e.Graphics.FillRectangle(SystemBrushes.Highlight, e.Bounds)
-                ' CurrentColor changes only when the selected item is painted as selected, so it
-                ' follows drawing. A row highlighted under the pointer in the open list is not the
-                ' selection and leaves it alone.
-                If e.Index = Me.SelectedIndex Then curCollor = Color.FromName(bgColor)
+                ' CurrentColor changes only when a selected row is painted, so it follows drawing
+                ' rather than SelectedIndex.
+                curCollor = Color.FromName(bgColor)
             Else
                 e.Graphics.FillRectangle(SystemBrushes.Window, e.Bounds)
             End If

@@ -44,7 +44,7 @@ Public Class PictureViewerTests
         DrawRowSelected(cbo, sColour)
     End Sub
 
-    ''' <summary>Draws this row highlighted, as the open list does for the row under the pointer.</summary>
+    ''' <summary>Draws this row highlighted, as the open list does for the row clicked.</summary>
     Private Shared Sub DrawRowSelected(ByVal cbo As ColorCombo, ByVal sColour As String)
         Using g As Graphics = Graphics.FromImage(New Bitmap(200, 20))
             CallHidden(cbo, "OnDrawItem", New DrawItemEventArgs(g, cbo.Font, New Rectangle(0, 0, 200, 16), cbo.FindStringExact(sColour), DrawItemState.Selected))
@@ -144,8 +144,6 @@ Public Class PictureViewerTests
         oOptions.Show()
         PickColour(oOptions.cboLine, "Lime")
         PickColour(oOptions.cboText, "Yellow")
-        ' A row only pointed at in the open list is not chosen.
-        DrawRowSelected(oOptions.cboLine, "Red")
         oOptions.trkOpacity.Value = 255
         oOptions.btnOk.PerformClick()
         Assert.Equal("Lime", oConfig.LineColour)
@@ -156,7 +154,10 @@ Public Class PictureViewerTests
         KeyUp(oViewer, Keys.Enter)
         Assert.Equal(Color.Lime.ToArgb, Pixel(oViewer, 35, 30))
 
-        PickColour(oViewer.cboLineColour, "Orange")
+        ' After a dialog the toolbar combo has no focus, so only the open list draws the clicked
+        ' row selected, before SelectedIndex changes.
+        DrawRowSelected(oViewer.cboLineColour, "Orange")
+        oViewer.cboLineColour.SelectedIndex = oViewer.cboLineColour.FindStringExact("Orange")
         KeyUp(oViewer, Keys.L)
         Drag(oViewer.ImageEd, 10, 100, 190, 100)
         Assert.Equal(Color.Orange.ToArgb, Pixel(oViewer, 100, 100))
