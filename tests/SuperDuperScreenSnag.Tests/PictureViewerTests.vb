@@ -38,10 +38,10 @@ Public Class PictureViewerTests
         Return CType(oViewer.ImageEd.Image, Bitmap).GetPixel(x, y).ToArgb
     End Function
 
-    ''' <summary>Makes the combo take this colour as a user's pick does: the selected row is drawn.</summary>
+    ''' <summary>Makes the combo take this colour as a user's pick in the open list does: the clicked row is drawn selected, then it is selected.</summary>
     Private Shared Sub PickColour(ByVal cbo As ColorCombo, ByVal sColour As String)
-        cbo.SelectedIndex = cbo.FindStringExact(sColour)
         DrawRowSelected(cbo, sColour)
+        cbo.SelectedIndex = cbo.FindStringExact(sColour)
     End Sub
 
     ''' <summary>Draws this row highlighted, as the open list does for the row clicked.</summary>
@@ -154,10 +154,9 @@ Public Class PictureViewerTests
         KeyUp(oViewer, Keys.Enter)
         Assert.Equal(Color.Lime.ToArgb, Pixel(oViewer, 35, 30))
 
-        ' After a dialog the toolbar combo has no focus, so only the open list draws the clicked
-        ' row selected, before SelectedIndex changes.
-        DrawRowSelected(oViewer.cboLineColour, "Orange")
-        oViewer.cboLineColour.SelectedIndex = oViewer.cboLineColour.FindStringExact("Orange")
+        ' After a dialog the toolbar combo has no focus, so only the open list draws the picked
+        ' row selected.
+        PickColour(oViewer.cboLineColour, "Orange")
         KeyUp(oViewer, Keys.L)
         Drag(oViewer.ImageEd, 10, 100, 190, 100)
         Assert.Equal(Color.Orange.ToArgb, Pixel(oViewer, 100, 100))
